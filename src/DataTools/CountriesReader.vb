@@ -1,0 +1,68 @@
+Imports System.IO
+Imports System.Xml
+Imports System.Resources
+
+Namespace DataTools
+Public Class CountriesReader
+
+    ' Raise Delegates
+    Public _delCountries As delCountries
+    Public _delEndJob As delEndJob
+
+    Public Sub getCountries()
+
+        Dim tmpFileStream As FileStream = Nothing
+
+        Dim XMLDoc As XmlDocument
+        Dim CountryInfoo As CountriesInfo
+        XMLDoc = New System.Xml.XmlDocument
+        CountryInfoo = Nothing
+        Dim CountryXmlCode As XmlNode = Nothing
+        Dim ListX As XmlNodeList = Nothing
+        Dim ListY As XmlNodeList = Nothing
+
+        Dim i As Integer
+
+        Try
+
+            ' Any exception below is caught and dropped, so a failure stops the loop and returns
+            ' without error.
+            XMLDoc.InnerXml = Nothing
+            ListX = XMLDoc.GetElementsByTagName("Table")
+            ' Only the first "Table" element is read; each of its child nodes is one country.
+            ListY = ListX(0).ChildNodes
+
+            For i = 0 To ListY.Count - 1
+
+                CountryInfoo = New CountriesInfo()
+
+                ' Fields are read by position: child 0 is the name, child 1 the GMT value, child 2
+                ' the calling code.
+                CountryInfoo.countryName = ListY.Item(i).ChildNodes(0).InnerText
+                CountryInfoo.countryGMT = ListY.Item(i).ChildNodes(1).InnerText
+                CountryInfoo.countryCallingCode = ListY.Item(i).ChildNodes(2).InnerText
+
+            Next
+
+            tmpFileStream.Close()
+
+        Catch objE As Exception
+        End Try
+
+
+    End Sub
+
+
+#Region "Delegates"
+
+    ' ----------------------------------------------
+    '   System Wide Delegates
+    ' ----------------------------------------------
+
+    ' part. XMLSettings
+    Public Delegate Sub delCountries(ByVal countryInfo As CountriesInfo)
+    Public Delegate Sub delEndJob()
+#End Region
+
+End Class
+End Namespace
