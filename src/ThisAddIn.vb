@@ -232,7 +232,7 @@ Public Class ThisAddIn
             myButton.Enabled = True
 
             ' Picture takes an IPictureDisp, so the bitmap resource is converted first.
-            myButton.Picture = PictureDispConverter.ToIPictureDisp(My.Resources.jalnerel)
+            myButton.Picture = ConvertImage.Convert(My.Resources.jalnerel)
 
 
         Catch ex As Exception

@@ -188,6 +188,11 @@ End Class
 
 
 <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+Friend NotInheritable Class ThisRibbonCollection
+End Class
+
+
+<Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
 Friend NotInheritable Class ThisFormRegionCollection
     Inherits Microsoft.Office.Tools.Outlook.FormRegionReadOnlyCollection
 

@@ -225,12 +225,11 @@ Public NotInheritable Class mrsendmessage
                 Next
 
                 ' This closing call always runs. When the count is an exact multiple of maxRec,
-                ' reclist here is just "0".
-                wssendsms.sendSMScs(LogId, TextBoxMessageText.Text, reclist, IIf(Not RadioButtonLatin.Checked, 6, 1), SelectedSenderId, locstrategydatetime, 1, 1)
+                ' reclist here is just "0". Its answer is the one shown.
+                ReturnMessageDescription(wssendsms.sendSMScs(LogId, TextBoxMessageText.Text, reclist, IIf(Not RadioButtonLatin.Checked, 6, 1), SelectedSenderId, locstrategydatetime, 1, 1))
 
             End If
 
-            System.Windows.Forms.MessageBox.Show("Message sent successfully.", "Jalnerel.com - SMS Service")
         Catch ex As SystemException
         Finally
             ' Finally also runs after the early Exit Sub, so the controls are re-enabled on every
@@ -590,7 +589,7 @@ Public NotInheritable Class mrsendmessage
 
     End Sub
 
-    Private Sub buttonUpdateBalance_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub buttonUpdateBalance_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles panelBalance.Click, labelBalance.Click, Label8.Click
         If textBoxUserName.Text = String.Empty Or textBoxPassword.Text = String.Empty Then
             System.Windows.Forms.MessageBox.Show("UserName and Password are required", "Jalnerel.com - SMS Service")
             Exit Sub
@@ -751,7 +750,7 @@ Public NotInheritable Class mrsendmessage
     End Function
 
 
-    Private Sub lblNewVersion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblNewVersion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNewVersion.Click
         System.Diagnostics.Process.Start("http://www.jalnerel.com/download.aspx")
     End Sub
 
