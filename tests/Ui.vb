@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports SmsGatewayStandIn
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -75,64 +74,3 @@ Public Module Ui
         Return shown
     End Function
 End Module
-
-''' <summary>
-''' A fresh gateway stand-in for each test, its accounts and outbox in a temporary folder, and a
-''' temporary home for the dialog's settings file.
-''' </summary>
-Public Class GatewayTest
-    Implements IDisposable
-
-    Protected ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-    Protected ReadOnly Gateway As Gateway
-    Protected ReadOnly Host As OutlookStandIn.OutlookHost
-
-    Public Sub New()
-        IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "data"))
-        Environment.SetEnvironmentVariable("XDG_DATA_HOME", IO.Path.Combine(Folder, "data"))
-        IO.File.WriteAllLines(IO.Path.Combine(Folder, "accounts.txt"), New String() {"demo,demo123,yes,100,.SMS.;MyShop", "closed,closed123,no,50,.SMS."})
-        Gateway = New Gateway(IO.Path.Combine(Folder, "accounts.txt"), Outbox, "1.0")
-        Gateway.Start()
-        Host = New OutlookStandIn.OutlookHost(SampleCsv)
-    End Sub
-
-    Public Shared ReadOnly Property SampleCsv() As String
-        Get
-            Return IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Outlook", "sample.csv"))
-        End Get
-    End Property
-
-    Protected ReadOnly Property Outbox() As String
-        Get
-            Return IO.Path.Combine(Folder, "outbox.txt")
-        End Get
-    End Property
-
-    Protected ReadOnly Property SettingsFile() As String
-        Get
-            Return IO.Path.Combine(Folder, "data", "mocloginData.xml")
-        End Get
-    End Property
-
-    Protected Function OpenDialog() As mrsendmessage
-        Dim dialog As New mrsendmessage
-        Answering(Sub() dialog.Show())
-        Return dialog
-    End Function
-
-    ''' <summary>
-    ''' Fills in the account on My Settings and clicks Test &amp; Save; returns the boxes shown.
-    ''' </summary>
-    Protected Function SaveAccount(ByVal dialog As mrsendmessage, ByVal user As String, ByVal password As String) As List(Of String)
-        Find(Of TextBox)(dialog, "textBoxUserName").Text = user
-        Find(Of TextBox)(dialog, "textBoxPassword").Text = password
-        Return Answering(Sub() Find(Of Button)(dialog, "ButtonGetSenderId").PerformClick())
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        Gateway.Stop()
-    End Sub
-End Class

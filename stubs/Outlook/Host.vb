@@ -45,6 +45,10 @@ Namespace OutlookStandIn
         Private addIn As IOfficeEntryPoint
 
         Public Sub New(ByVal folderCsv As String)
+            ' Mono's WCF client completes a call through the current SynchronizationContext: with
+            ' WinForms' own, a call made on the window's thread would wait for that same thread.
+            WindowsFormsSynchronizationContext.AutoInstall = False
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
             If folderCsv IsNot Nothing Then
                 Explorer = New ExplorerWindow(ReadFolder(folderCsv))
                 AddHandler Explorer.FormClosed, Sub() Shutdown()

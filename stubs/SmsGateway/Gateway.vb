@@ -112,6 +112,7 @@ Namespace SmsGatewayStandIn
                 reply = Envelope("<soap:Fault><faultcode>soap:Server</faultcode><faultstring>" & System.Security.SecurityElement.Escape(ex.Message) & "</faultstring></soap:Fault>")
             End Try
             Dim bytes As Byte() = Encoding.UTF8.GetBytes(reply)
+            context.Response.KeepAlive = False
             context.Response.StatusCode = status
             context.Response.ContentType = "text/xml; charset=utf-8"
             context.Response.ContentLength64 = bytes.Length
