@@ -42,10 +42,6 @@ Namespace SmsGatewayStandIn
         Private Const Ns As String = "http://webservice.moursel.com/"
 
         Public ReadOnly Accounts As New Dictionary(Of String, Account)
-        ''' <summary>
-        ''' Every request received: the operation's name under "op", then its arguments by name.
-        ''' </summary>
-        Public ReadOnly Received As New List(Of Dictionary(Of String, String))
         Public Version As String
         Private ReadOnly outbox As String
         Private ReadOnly sessions As New Dictionary(Of String, Account)
@@ -103,8 +99,7 @@ Namespace SmsGatewayStandIn
                 For Each node As XmlNode In call_.ChildNodes
                     args(node.LocalName) = node.InnerText
                 Next
-                SyncLock Received
-                    Received.Add(args)
+                SyncLock Accounts
                     reply = Answer(args)
                 End SyncLock
             Catch ex As Exception
@@ -132,7 +127,9 @@ Namespace SmsGatewayStandIn
                 Case "getBalance"
                     Return Result(op, If(account Is Nothing, "-10", account.Balance.ToString(Globalization.CultureInfo.InvariantCulture)))
                 Case "sendSMScs"
-                    Return Result(op, Send(account, args))
+                    Dim code As String = Send(account, args)
+                    Console.WriteLine(String.Join(" ", op, args("receivers").Split("~"c).Length - 1, "receivers, last", args("last"), "->", code))
+                    Return Result(op, code)
                 Case "gov"
                     Return Result(op, Version)
             End Select
