@@ -41,8 +41,8 @@ Namespace SmsGatewayStandIn
         Public Const Address As String = "http://127.0.0.1:8731/"
         Private Const Ns As String = "http://webservice.moursel.com/"
 
-        Public ReadOnly Accounts As New Dictionary(Of String, Account)
-        Public Version As String
+        Private ReadOnly Accounts As New Dictionary(Of String, Account)
+        Private ReadOnly Version As String
         Private ReadOnly outbox As String
         Private ReadOnly sessions As New Dictionary(Of String, Account)
         Private listener As HttpListener
