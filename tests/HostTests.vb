@@ -50,6 +50,7 @@ Public Class HostProbe
                                                    seen("tab") = Find(Of TabControl)(dialog, "TabControlHelp").SelectedTab.Text
                                                    seen("notice") = Find(Of Label)(dialog, "lblNotification").Visible
                                                    seen("sender") = Find(Of ComboBox)(dialog, "ComboBoxSenderId").Text
+                                                   seen("help") = Find(Of RichTextBox)(dialog, "RichTextBox1").Text
                                                    dialog.Close()
                                                End Sub)
         Return seen
@@ -106,6 +107,9 @@ Public Class HostTests
         Assert.Equal("My Settings", first("tab"))
         Assert.Equal("True", first("notice"))
         Assert.Equal(".SMS.", first("sender"))
+        For Each heading As String In {"My Settings", "Message text", "Receivers", "Send Message", "Delivery Report"}
+            Assert.Contains(vbLf & heading & vbLf, first("help"))
+        Next
         Dim second As Dictionary(Of String, String) = probe.ClickButton(New Integer() {4})
         Assert.NotEqual(first("id"), second("id"))
         Assert.Equal("Lina Khoury=70 987 654", second("grid"))

@@ -30,6 +30,9 @@ Namespace OutlookStandIn
             If host.Explorer Is Nothing Then
                 host.Shutdown()
             Else
+                ' As .NET Framework's WinForms does for Outlook: an event handler's exception is shown
+                ' and the windows go on, where Mono would end the message loop.
+                AddHandler System.Windows.Forms.Application.ThreadException, Sub(sender, e) System.Windows.Forms.MessageBox.Show(e.Exception.Message)
                 System.Windows.Forms.Application.Run(host.Explorer)
             End If
         End Sub
