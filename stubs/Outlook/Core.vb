@@ -79,8 +79,6 @@ Namespace Microsoft.Office.Core
 
         Public Event Click(ByVal Ctrl As CommandBarButton, ByRef CancelDefault As Boolean)
 
-        Private _picture As stdole.IPictureDisp
-
         Friend Sub New()
             AddHandler Item.Click, AddressOf ItemClick
         End Sub
@@ -115,11 +113,10 @@ Namespace Microsoft.Office.Core
         End Property
 
         ''' <summary>
-        ''' Kept as it is given: the stand-in draws no picture.
+        ''' Taken and dropped: the stand-in draws no picture.
         ''' </summary>
         Public WriteOnly Property Picture() As stdole.IPictureDisp
             Set(ByVal value As stdole.IPictureDisp)
-                _picture = value
             End Set
         End Property
     End Class

@@ -45,7 +45,6 @@ Namespace SmsGatewayStandIn
         Private ReadOnly Version As String
         Private ReadOnly outbox As String
         Private ReadOnly sessions As New Dictionary(Of String, Account)
-        Private listener As HttpListener
 
         Public Sub New(ByVal accountsFile As String, ByVal outbox As String, ByVal version As String)
             Me.outbox = outbox
@@ -63,14 +62,10 @@ Namespace SmsGatewayStandIn
         End Sub
 
         Public Sub Start()
-            listener = New HttpListener
+            Dim listener As New HttpListener
             listener.Prefixes.Add(Address)
             listener.Start()
             listener.BeginGetContext(AddressOf OnContext, listener)
-        End Sub
-
-        Public Sub [Stop]()
-            listener.Close()
         End Sub
 
         ''' <summary>
