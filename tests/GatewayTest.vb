@@ -18,7 +18,13 @@ Public Class GatewayTest
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", IO.Path.Combine(Folder, "data"))
         IO.File.WriteAllLines(IO.Path.Combine(Folder, "accounts.txt"), New String() {"demo,demo123,yes,100,.SMS.;MyShop", "closed,closed123,no,50,.SMS."})
         StartGateway("1.0")
-        Host = New OutlookStandIn.OutlookHost(SampleCsv)
+        Try
+            Host = New OutlookStandIn.OutlookHost(SampleCsv)
+        Catch
+            ' xunit disposes no object whose constructor failed.
+            StopGateway()
+            Throw
+        End Try
     End Sub
 
     Protected Sub StartGateway(ByVal version As String)
@@ -35,11 +41,17 @@ Public Class GatewayTest
                                                    listening.Set()
                                                End Sub
         gateway.BeginOutputReadLine()
-        Assert.True(listening.WaitOne(20000), "the gateway did not start")
+        If listening.WaitOne(20000) Then Return
+        StopGateway()
+        Assert.Fail("the gateway did not start")
     End Sub
 
     Protected Sub StopGateway()
-        gateway.Kill()
+        Try
+            gateway.Kill()
+        Catch ex As InvalidOperationException
+            ' It has exited already.
+        End Try
         gateway.WaitForExit()
     End Sub
 
@@ -86,9 +98,12 @@ Public Class GatewayTest
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        StopGateway()
+        Try
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                f.Close()
+            Next
+        Finally
+            StopGateway()
+        End Try
     End Sub
 End Class

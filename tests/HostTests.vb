@@ -98,12 +98,14 @@ Public Class HostTests
     Public Sub TheButtonOpensAFreshDialogWithTheSelectedContacts()
         Dim probe As HostProbe = NewProbe()
         probe.Start(GatewayTest.SampleCsv)
+        Dim before As Date = Now
         Dim first As Dictionary(Of String, String) = probe.ClickButton(New Integer() {0, 1, 3})
+        Dim after As Date = Now
         Assert.Equal("Rami Haddad=03 123 456;Claire Martin=+33 6 12 34 56 78", first("grid"))
         Assert.Equal(TimeZone.CurrentTimeZone.GetUtcOffset(Now).TotalHours & " of 25", first("gmt"))
         Assert.Equal(CStr(GmtCoutry.loadcountries().Rows.Count), first("countries"))
         Assert.Equal("False", first("schedule"))
-        Assert.Equal(Now.Hour & ":" & Now.Minute, first("time"))
+        Assert.Contains(first("time"), {before.Hour & ":" & before.Minute, after.Hour & ":" & after.Minute})
         Assert.Equal("My Settings", first("tab"))
         Assert.Equal("True", first("notice"))
         Assert.Equal(".SMS.", first("sender"))

@@ -37,8 +37,8 @@ Public Module Ui
     End Sub
 
     Public Sub PumpUntil(ByVal done As Func(Of Boolean))
-        Dim limit As DateTime = DateTime.Now.AddSeconds(20)
-        While Not done() AndAlso DateTime.Now < limit
+        Dim clock As Stopwatch = Stopwatch.StartNew()
+        While Not done() AndAlso clock.Elapsed.TotalSeconds < 20
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         End While
