@@ -6,9 +6,8 @@
 Public Class GmtCoutry
 
     ''' <summary>
-    ''' Shared, so every caller sees one list. Nothing here clears it, so each call to loadcountries
-    ''' appends another full set of entries. After two calls each code is listed twice, and list
-    ''' index i lines up with table row i only for the first set.
+    ''' Shared, so every caller sees one list. Each call to loadcountries clears it and fills it
+    ''' again, so list index i lines up with row i of the table that call returns.
     ''' </summary>
     Public Shared listOfCountryPrefix As New List(Of DataTools.CountriesInfo)
 
@@ -175,6 +174,7 @@ Public Class GmtCoutry
         ' This first instance is never added to the list. Each country below creates its own
         ' instance before filling it in.
         Dim cntinf As New DataTools.CountriesInfo
+        listOfCountryPrefix.Clear()
         ' Same two untyped String columns as the time-zone table. Text holds the country name and
         ' Value holds the calling code without a leading plus or zeros.
         Dim dt As New DataTable
@@ -184,8 +184,8 @@ Public Class GmtCoutry
 
         Dim dr As DataRow
 
-        ' Each country adds one table row and then one list entry, in the same order. On a first
-        ' call, table row i and listOfCountryPrefix(i) describe the same country. Keep the two
+        ' Each country adds one table row and then one list entry, in the same order, so table
+        ' row i and listOfCountryPrefix(i) describe the same country. Keep the two
         ' steps together when adding or removing a country, or the positions drift apart.
         dr = dt.NewRow
         dr.Item(0) = "ALGERIA"
@@ -632,13 +632,13 @@ Public Class GmtCoutry
         cntinf = New DataTools.CountriesInfo
         dr = dt.NewRow
         dr.Item(0) = "JERSEY"
-        ' Code 962 appears twice, here and for JORDAN, both with length 9. A lookup by code cannot
-        ' tell the two rows apart.
-        dr.Item(1) = "962"
+        ' Code 44 appears twice, here and for UNITED KINGDOM, both with length 10. A lookup by code
+        ' cannot tell the two rows apart.
+        dr.Item(1) = "44"
         dt.Rows.Add(dr)
         cntinf = New DataTools.CountriesInfo
-        cntinf.countryCallingCode = "962"
-        cntinf.countryNumberLength = "9"
+        cntinf.countryCallingCode = "44"
+        cntinf.countryNumberLength = "10"
         listOfCountryPrefix.Add(cntinf)
         cntinf = Nothing
 

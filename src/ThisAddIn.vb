@@ -251,8 +251,10 @@ Public Class ThisAddIn
             ' which is not set here.
             Dim smsForm As New mrsendmessage
             smsForm.ShowDialog()
+            smsForm.Dispose()
 
         Catch ex As SystemException
+            MsgBox(ex.Message)
         Finally
         End Try
     End Sub

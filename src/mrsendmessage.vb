@@ -231,6 +231,7 @@ Public NotInheritable Class mrsendmessage
             End If
 
         Catch ex As SystemException
+            MsgBox(ex.Message)
         Finally
             ' Finally also runs after the early Exit Sub, so the controls are re-enabled on every
             ' path.
@@ -283,6 +284,8 @@ Public NotInheritable Class mrsendmessage
         End If
         testConnection()
         If isConnected = False Then
+            Dim del As New DelStatus(AddressOf BeforeAfterGetSenderId)
+            Me.Invoke(del, True)
             Exit Sub
         End If
         ' LogId was set by testConnection just above.
@@ -386,6 +389,9 @@ Public NotInheritable Class mrsendmessage
 
         Catch ex As SystemException
             isConnected = False
+            MsgBox(ex.Message)
+            Dim del As New DelStatus(AddressOf BeforeAfterGetSenderId)
+            Me.Invoke(del, True)
         End Try
 
     End Sub
@@ -518,6 +524,7 @@ Public NotInheritable Class mrsendmessage
 
 
         Catch ex As SystemException
+            MsgBox(ex.Message)
         Finally
             Dim del As New Del(AddressOf enabledform)
             Invoke(del)
@@ -637,8 +644,7 @@ Public NotInheritable Class mrsendmessage
             breaklen = MessageLenght.CalculateMessageLenghtUnicode(TextBoxMessageText.Text)
         End If
 
-        ' Cached so the radio button handlers can rebuild the counter without recounting for the
-        ' label's first part.
+        ' Kept for the radio button handlers, which recount it for the mode they switch to.
         messageLenghtText = breaklen.ToString
         If RadioButtonLatin.Checked Then
             labelCounter.Text = breaklen.ToString + " / " + MessageLenght.CalculateMessageCountLatin(breaklen).ToString + " sms"
@@ -655,11 +661,11 @@ Public NotInheritable Class mrsendmessage
     Private Sub RadioButtonLatin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonLatin.CheckedChanged
         If RadioButtonLatin.Checked Then
             TextBoxMessageText.TextAlign = HorizontalAlignment.Left
-            ' messageLenghtText still holds the length counted for the previous mode until the
-            ' next TextChanged.
+            messageLenghtText = MessageLenght.CalculateMessageLenght(TextBoxMessageText.Text).ToString
             labelCounter.Text = messageLenghtText + " / " + MessageLenght.CalculateMessageCountLatin(MessageLenght.CalculateMessageLenght(TextBoxMessageText.Text)).ToString + " sms"
         Else
             TextBoxMessageText.TextAlign = HorizontalAlignment.Right
+            messageLenghtText = MessageLenght.CalculateMessageLenghtUnicode(TextBoxMessageText.Text).ToString
             labelCounter.Text = messageLenghtText + " / " + MessageLenght.CalculateMessageCountUnicode(MessageLenght.CalculateMessageLenghtUnicode(TextBoxMessageText.Text)).ToString + " sms"
 
         End If

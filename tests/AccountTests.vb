@@ -10,6 +10,9 @@ Public Class AccountTests
         Assert.Equal({"Invalid UserName and Password"}, SaveAccount(dialog, "demo", "wrong"))
         Assert.Equal({"Inactive account"}, SaveAccount(dialog, "closed", "closed123"))
         Assert.False(IO.File.Exists(SettingsFile))
+        IO.Directory.Delete(IO.Path.GetDirectoryName(SettingsFile))
+        Assert.Single(SaveAccount(dialog, "demo", "demo123"))
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(SettingsFile))
 
         Assert.Empty(SaveAccount(dialog, "demo", "demo123"))
         Assert.Equal("100", Find(Of Label)(dialog, "labelBalance").Text)
@@ -41,6 +44,7 @@ Public Class AccountTests
         StopGateway()
         SaveAccount(dialog, "demo", "demo123")
         Assert.True(Find(Of Panel)(dialog, "pnlConnection").Visible)
+        Assert.True(Find(Of Button)(dialog, "ButtonGetSenderId").Enabled)
         StartGateway("1.0")
         Click(Find(Of Button)(dialog, "Button1"))
         Assert.False(Find(Of Panel)(dialog, "pnlConnection").Visible)

@@ -42,5 +42,7 @@ Public Class RulesTests
         For i As Integer = 0 To countries.Rows.Count - 1
             Assert.Equal(CStr(countries.Rows(i)("Value")), GmtCoutry.listOfCountryPrefix(i).countryCallingCode)
         Next
+        Assert.Equal("44", CStr(countries.Select("Text = 'JERSEY'")(0)("Value")))
+        Assert.ThrowsAny(Of Exception)(Sub() Call New DataTools.CountriesReader().getCountries())
     End Sub
 End Class

@@ -47,7 +47,7 @@ Public Class SendTests
         Assert.Equal(159, box.Text.Length)
         Find(Of RadioButton)(dialog, "RadioButtonUnicode").Checked = True
         Assert.Equal(HorizontalAlignment.Right, box.TextAlign)
-        Assert.Equal("160 / 3 sms", counter.Text)
+        Assert.Equal("159 / 3 sms", counter.Text)
         Type(box, "z")
         Assert.Equal(159, box.Text.Length)
     End Sub
@@ -98,6 +98,9 @@ Public Class SendTests
         Assert.Equal({"Not enough balance"}, Send(dialog, "0"))
         Find(Of TextBox)(dialog, "textBoxPassword").Text = "wrong"
         Assert.Equal({"Invalid UserName and Password"}, Send(dialog))
+        StopGateway()
+        Assert.Single(Send(dialog))
+        Assert.True(Find(Of Button)(dialog, "buttonSendMessage").Enabled)
     End Sub
 
     <Fact>

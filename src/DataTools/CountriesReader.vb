@@ -25,8 +25,7 @@ Public Class CountriesReader
 
         Try
 
-            ' Any exception below is caught and dropped, so a failure stops the loop and returns
-            ' without error.
+            ' Any exception below stops the loop and is passed on to the caller.
             XMLDoc.InnerXml = Nothing
             ListX = XMLDoc.GetElementsByTagName("Table")
             ' Only the first "Table" element is read; each of its child nodes is one country.
@@ -41,12 +40,15 @@ Public Class CountriesReader
                 CountryInfoo.countryName = ListY.Item(i).ChildNodes(0).InnerText
                 CountryInfoo.countryGMT = ListY.Item(i).ChildNodes(1).InnerText
                 CountryInfoo.countryCallingCode = ListY.Item(i).ChildNodes(2).InnerText
+                If _delCountries IsNot Nothing Then _delCountries(CountryInfoo)
 
             Next
+            If _delEndJob IsNot Nothing Then _delEndJob()
 
-            tmpFileStream.Close()
+            If tmpFileStream IsNot Nothing Then tmpFileStream.Close()
 
         Catch objE As Exception
+            Throw
         End Try
 
 
