@@ -36,7 +36,6 @@ Public Class RulesTests
         For i As Integer = 0 To 24
             Assert.Equal(i - 12, CInt(gmt.Rows(i)("Value")))
         Next
-        GmtCoutry.listOfCountryPrefix.Clear()
         Dim countries As DataTable = GmtCoutry.loadcountries()
         Assert.Equal(countries.Rows.Count, GmtCoutry.listOfCountryPrefix.Count)
         For i As Integer = 0 To countries.Rows.Count - 1
