@@ -565,7 +565,7 @@ Public NotInheritable Class mrsendmessage
 
     End Sub
     'Send SMS -Click
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonSendMessage.Click
+    Private Sub buttonSendMessage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonSendMessage.Click
         If TextBoxMessageText.Text.Trim.Length = 0 Then
             System.Windows.Forms.MessageBox.Show("Please enter a text.", "Jalnerel.com - SMS Service")
             Exit Sub
@@ -760,7 +760,7 @@ Public NotInheritable Class mrsendmessage
         System.Diagnostics.Process.Start("http://www.jalnerel.com/download.aspx")
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' Retry only re-runs the connection check. Balance and sender IDs are refreshed through
         ' testAccount.
