@@ -2,15 +2,12 @@ Imports System.Text.RegularExpressions
 
 Public Class MessageLenght
     Public Shared Function CalculateMessageLenght(ByVal MessageBody As String) As Integer
-        Dim TemplateMessageBody As String
-        TemplateMessageBody = MessageBody
-
         Dim length As Integer
         ' Escape, strip the escaped CR, then unescape to count the body without carriage returns,
         ' e.g. "a[b]" plus CR LF gives 5.
-        length = Regex.Unescape(Regex.Escape(TemplateMessageBody).Replace("\r", "")).Length
+        length = Regex.Unescape(Regex.Escape(MessageBody).Replace("\r", "")).Length
         Dim AfterLength As String
-        AfterLength = TemplateMessageBody _
+        AfterLength = MessageBody _
             .Replace("~", "") _
             .Replace("\", "") _
             .Replace("]", "") _
@@ -21,17 +18,13 @@ Public Class MessageLenght
             .Replace("^", "")
 
         'getting the difference which showed how many escape cahrs stored in body
-        length = length + (TemplateMessageBody.Length - AfterLength.Length)
+        length = length + (MessageBody.Length - AfterLength.Length)
         Return length
     End Function
 
 
     Public Shared Function CalculateMessageLenghtUnicode(ByVal MessageBody As String) As Integer
-        Dim TemplateMessageBody As String
-        TemplateMessageBody = MessageBody
-        Dim length As Integer
-        length = TemplateMessageBody.Replace(vbCr, String.Empty).Length
-        Return length
+        Return MessageBody.Replace(vbCr, String.Empty).Length
     End Function
 
 

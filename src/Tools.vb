@@ -4,7 +4,7 @@ Public Class Tools
     ''' </summary>
     Public Shared Function TryParseToInt(ByVal myChar As String) As Boolean
         Try
-            Dim parsedItem As Integer = Integer.Parse(myChar)
+            Integer.Parse(myChar)
             Return True
         Catch
             Return False

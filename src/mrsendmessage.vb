@@ -196,7 +196,7 @@ Public NotInheritable Class mrsendmessage
                     ' The chosen date and time are read as local to the selected GMT offset and
                     ' moved to UTC by subtracting it. For example, 14:30 at offset +2 becomes
                     ' 12:30. The result is sent as yyyyMMddHHmm, 12 digits; "0" means send now.
-                    StrategyDateTime = DateAdd(DateInterval.Hour, Convert.ToDouble(-SelectedGmt), StrategyDateTime)
+                    StrategyDateTime = DateAdd(DateInterval.Hour, -SelectedGmt, StrategyDateTime)
                     Dim temp() As String = {StrategyDateTime.Year.ToString("0000"), StrategyDateTime.Month.ToString("00"), StrategyDateTime.Day.ToString("00"), StrategyDateTime.Hour.ToString("00"), StrategyDateTime.Minute.ToString("00")}
                     locstrategydatetime = String.Concat(temp)
                 Else
@@ -303,7 +303,6 @@ Public NotInheritable Class mrsendmessage
 
             Dim del As New Del(AddressOf FillSenderId)
             Invoke(del)
-            del = Nothing
             'gmt stuff
             If code = 0 Then
 
@@ -491,7 +490,7 @@ Public NotInheritable Class mrsendmessage
                 reclist = "0"
                 If CheckBox1.Checked = True Then
                     StrategyDateTime = New DateTime(dtptosend.Value.Year, dtptosend.Value.Month, dtptosend.Value.Day, hour, minute, 0)
-                    StrategyDateTime = DateAdd(DateInterval.Hour, Convert.ToDouble(-SelectedGmt), StrategyDateTime)
+                    StrategyDateTime = DateAdd(DateInterval.Hour, -SelectedGmt, StrategyDateTime)
                     Dim temp() As String = {StrategyDateTime.Year.ToString("0000"), StrategyDateTime.Month.ToString("00"), StrategyDateTime.Day.ToString("00"), StrategyDateTime.Hour.ToString("00"), StrategyDateTime.Minute.ToString("00")}
                     locstrategydatetime = String.Concat(temp)
                 Else
@@ -636,7 +635,6 @@ Public NotInheritable Class mrsendmessage
     End Sub
 
     Private Sub TextBoxMessageText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxMessageText.TextChanged
-        Dim messageText As String = TextBoxMessageText.Text
         Dim breaklen As Integer
         If RadioButtonLatin.Checked Then
             breaklen = MessageLenght.CalculateMessageLenght(TextBoxMessageText.Text)
@@ -743,8 +741,6 @@ Public NotInheritable Class mrsendmessage
             End If
         Next
 
-        Dim repoCountry As ObdeRen.DataTools.CountriesInfo
-        repoCountry = Nothing
         ' Short numbers are treated as local and get the country's calling code. With a length of
         ' 8 and code "99", "1234-5678" gives "12345678" and then "9912345678". A number already
         ' longer than 8 digits is left as it is. This relies on listOfCountryPrefix being in the

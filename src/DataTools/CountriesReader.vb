@@ -16,8 +16,6 @@ Public Class CountriesReader
         Dim XMLDoc As XmlDocument
         Dim CountryInfoo As CountriesInfo
         XMLDoc = New System.Xml.XmlDocument
-        CountryInfoo = Nothing
-        Dim CountryXmlCode As XmlNode = Nothing
         Dim ListX As XmlNodeList = Nothing
         Dim ListY As XmlNodeList = Nothing
 
