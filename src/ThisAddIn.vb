@@ -237,7 +237,6 @@ Public Class ThisAddIn
 
         Catch ex As Exception
             MsgBox(ex.Message)
-        Finally
         End Try
 
     End Sub
@@ -255,7 +254,6 @@ Public Class ThisAddIn
 
         Catch ex As SystemException
             MsgBox(ex.Message)
-        Finally
         End Try
     End Sub
 End Class

@@ -431,7 +431,7 @@ Public NotInheritable Class mrsendmessage
 
     Private Sub RadioButtonUnicode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonUnicode.CheckedChanged
 
-        If RadioButtonUnicode.Checked And TextBoxMessageText.Text.Length > (69) Then
+        If RadioButtonUnicode.Checked And TextBoxMessageText.Text.Length > 69 Then
             TextBoxMessageText.TextAlign = HorizontalAlignment.Right
         End If
 
@@ -444,21 +444,21 @@ Public NotInheritable Class mrsendmessage
         ' Character 22 is Ctrl+V. A paste that would take the text past 160 Latin or 70 Unicode
         ' characters is dropped whole.
         If Clipboard.ContainsText And Asc(e.KeyChar) = 22 Then
-            If RadioButtonLatin.Checked And (TextBoxMessageText.Text.Length + Clipboard.GetText.Length) > (159) Then
+            If RadioButtonLatin.Checked And (TextBoxMessageText.Text.Length + Clipboard.GetText.Length) > 159 Then
                 e.Handled = True
 
-            ElseIf Not RadioButtonLatin.Checked And (TextBoxMessageText.Text.Length + Clipboard.GetText.Length) > (69) Then
+            ElseIf Not RadioButtonLatin.Checked And (TextBoxMessageText.Text.Length + Clipboard.GetText.Length) > 69 Then
                 e.Handled = True
             End If
         End If
         ' The check runs before the key is applied, so typing stops once the text holds 160 Latin
         ' or 70 Unicode characters. Backspace is let through above.
         If RadioButtonLatin.Checked Then
-            If TextBoxMessageText.Text.Length > (159) Then
+            If TextBoxMessageText.Text.Length > 159 Then
                 e.Handled = True
             End If
         Else
-            If TextBoxMessageText.Text.Length > (69) Then
+            If TextBoxMessageText.Text.Length > 69 Then
                 e.Handled = True
             End If
         End If
@@ -704,7 +704,7 @@ Public NotInheritable Class mrsendmessage
 
         Dim dInfo As String()
 
-        For i As Object = 0 To list.count - 1
+        For i As Integer = 0 To list.count - 1
             dInfo = New String() {list.item(i).FullName, list.item(i).Mobile}
             DGContacts.Rows.Add(dInfo)
         Next i
