@@ -397,15 +397,15 @@ Public NotInheritable Class mrsendmessage
 
     Public Sub FillSenderId()
 
-        Dim proc_list As New List(Of String)
+        Dim senderIdList As New List(Of String)
 
         labelBalance.Text = userBalance.ToString
 
         For i As Integer = 0 To (SenderId.Count - 1)
-            proc_list.Add(SenderId(i))
+            senderIdList.Add(SenderId(i))
         Next
         ' An empty SenderId array binds an empty list.
-        ComboBoxSenderId.DataSource = proc_list
+        ComboBoxSenderId.DataSource = senderIdList
         BeforeAfterGetSenderId(True)
 
     End Sub

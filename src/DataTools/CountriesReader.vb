@@ -14,10 +14,10 @@ Public Class CountriesReader
         Dim tmpFileStream As FileStream = Nothing
 
         Dim XMLDoc As XmlDocument
-        Dim CountryInfoo As CountriesInfo
+        Dim CountryInfo As CountriesInfo
         XMLDoc = New System.Xml.XmlDocument
-        Dim ListX As XmlNodeList = Nothing
-        Dim ListY As XmlNodeList = Nothing
+        Dim TableList As XmlNodeList = Nothing
+        Dim CountryList As XmlNodeList = Nothing
 
         Dim i As Integer
 
@@ -25,20 +25,20 @@ Public Class CountriesReader
 
             ' Any exception below stops the loop and is passed on to the caller.
             XMLDoc.InnerXml = Nothing
-            ListX = XMLDoc.GetElementsByTagName("Table")
+            TableList = XMLDoc.GetElementsByTagName("Table")
             ' Only the first "Table" element is read; each of its child nodes is one country.
-            ListY = ListX(0).ChildNodes
+            CountryList = TableList(0).ChildNodes
 
-            For i = 0 To ListY.Count - 1
+            For i = 0 To CountryList.Count - 1
 
-                CountryInfoo = New CountriesInfo()
+                CountryInfo = New CountriesInfo()
 
                 ' Fields are read by position: child 0 is the name, child 1 the GMT value, child 2
                 ' the calling code.
-                CountryInfoo.countryName = ListY.Item(i).ChildNodes(0).InnerText
-                CountryInfoo.countryGMT = ListY.Item(i).ChildNodes(1).InnerText
-                CountryInfoo.countryCallingCode = ListY.Item(i).ChildNodes(2).InnerText
-                If _delCountries IsNot Nothing Then _delCountries(CountryInfoo)
+                CountryInfo.countryName = CountryList.Item(i).ChildNodes(0).InnerText
+                CountryInfo.countryGMT = CountryList.Item(i).ChildNodes(1).InnerText
+                CountryInfo.countryCallingCode = CountryList.Item(i).ChildNodes(2).InnerText
+                If _delCountries IsNot Nothing Then _delCountries(CountryInfo)
 
             Next
             If _delEndJob IsNot Nothing Then _delEndJob()
